@@ -353,7 +353,7 @@ Public Class MainForm
             TextBox6.Text = k2
             figure1.PlotPoint(g1, W_index, U_index, Plot, k1, k2)
 
-            Label7.Text = Format(figure1.LSM(a, b, c, d, W_index, U_index, k2, k1), "0.0000")
+            Label7.Text = Format(figure1.LSM(Val(TextBox3.Text), Val(TextBox2.Text), Val(TextBox4.Text), Val(TextBox1.Text), W_index, U_index, k2, k1), "0.0000")
             k(line) = k2
         End If
 

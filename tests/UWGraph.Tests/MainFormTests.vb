@@ -121,6 +121,16 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub AddCurveShowsTheResidualOfTheConstantsItCommits()
+        OpenCsv(data)
+        SetConstants("1", "1.55", "1.25", "1000", "1", "")
+        form.Button1.PerformClick()
+        form.追加描写AToolStripMenuItem.PerformClick()
+        Assert.Equal("0.0002", form.Label7.Text)
+        Assert.Equal("2", form.Label10.Text)
+    End Sub
+
+    <Fact>
     Public Sub EraseRemovesTheCurvesAndKeepsThePoints()
         OpenCsv(data)
         SetConstants("2", "1.4", "1.0", "80", "4", "9")
