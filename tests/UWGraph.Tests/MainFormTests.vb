@@ -7,7 +7,7 @@ Imports UW_Graph
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Each job of the main window, driven through its menus and buttons on the data of the README.
+''' Each job of the main window, driven through its menus and buttons on a table of twelve size/weight rows.
 ''' </summary>
 Public Class MainFormTests
     Implements IDisposable
