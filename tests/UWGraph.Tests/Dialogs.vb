@@ -8,7 +8,7 @@ Public Class Dialogs
     Private ReadOnly timer As New Timer With {.Interval = 50}
     Public Messages As Integer
 
-    Public Sub New(Optional path As String = Nothing)
+    Public Sub New(path As String)
         AddHandler timer.Tick,
             Sub()
                 For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
