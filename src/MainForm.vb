@@ -456,11 +456,11 @@ Public Class MainForm
             mi = Val(TextBox7.Text)
             ma = Val(TextBox8.Text)
 
-            ' ma is used as a 1-based number and mi indexes the arrays directly. An empty or zero
+            ' mi and ma count points from 1, both ends included. An empty or zero TextBox7 or
             ' TextBox8 gives index -1, and nothing here catches it.
             W_max = W_index(ma - 1)
-            W_min = W_index(mi)
-            U_min = U_index(mi)
+            W_min = W_index(mi - 1)
+            U_min = U_index(mi - 1)
             U_max = U_index(ma - 1)
 
             figure1.max_min(x_min, x_max, y_min, y_max, W_min, W_max, U_max, U_min)

@@ -244,9 +244,9 @@ Module figure1
         '****************************************
         Try
 
-            ' z1 is a zero-based start and z2 an exclusive end. Points are plotted only when z2
+            ' z1 and z2 count points from 1, both ends included. Points are plotted only when z2
             ' does not exceed j.
-            For k As Integer = z1 To z2 - 1
+            For k As Integer = z1 - 1 To z2 - 1
 
                 If k + 1 > k And z2 <= j Then 'ズームするデータのプロットデータ色分け
 

@@ -147,12 +147,15 @@ Public Class MainFormTests
     <Fact>
     Public Sub ZoomRescalesTheAxesToTheChosenPointsAndBackRestoresThem()
         OpenCsv(data)
-        form.TextBox7.Text = "1"
+        form.TextBox7.Text = "2"
         form.TextBox8.Text = "6"
         form.Button2.PerformClick()
         Assert.Equal({1.0, 1000, 0.01, 1}, Axes())
+        Dim zoomed As Integer = Pixels(Color.Blue)
         form.Button3.PerformClick()
         Assert.Equal({1.0, 1000, 0.001, 1}, Axes())
+        ' Each point is the same blue circle, so points 2 to 6 take five elevenths of the blue of all eleven.
+        Assert.Equal(Pixels(Color.Blue) * 5, zoomed * 11)
     End Sub
 
     <Fact>
