@@ -31,7 +31,7 @@ Public Class Graph
         Select Case index
             Case 1
                 MyPen.Color = cL
-                g.DrawLine(MyPen, CInt(kx * x1), CInt(ky * 0), CInt(kx * x2), CInt(ky * y1))
+                g.DrawLine(MyPen, CInt(kx * x1), CInt(ky * y1), CInt(kx * x2), CInt(ky * y1))
                 g.DrawLine(MyPen, CInt(kx * x1), CInt(ky * y1), CInt(kx * x1), CInt(ky * y2))
             Case 2
                 MyPen.Color = cL
@@ -89,6 +89,7 @@ Public Class Graph
         g.ScaleTransform(1, -1)
         g.DrawString(s, f, MyBrush, CSng(kx * x), CSng(-ky * (y)))
         g.ScaleTransform(1, -1)
+        f.Dispose()
     End Sub
     Sub Drawtext_y_Axis1(ByVal s As String, ByVal x As Double, ByVal y As Double, _
                  ByVal cL As Color, ByVal fsize As Integer)
@@ -98,6 +99,7 @@ Public Class Graph
         ' Shifts the label 35 pixels left of the point.
         g.DrawString(s, f, MyBrush, CSng(kx * x - 35), CSng(-ky * (y)))
         g.ScaleTransform(1, -1)
+        f.Dispose()
     End Sub
     Sub Drawtext_y_Axis2(ByVal s As String, ByVal x As Double, ByVal y As Double, _
                  ByVal cL As Color, ByVal fsize As Integer)
@@ -106,6 +108,7 @@ Public Class Graph
         g.ScaleTransform(1, -1)
         g.DrawString(s, f, MyBrush, CSng(kx * x - 50), CSng(-ky * (y)))
         g.ScaleTransform(1, -1)
+        f.Dispose()
     End Sub
     Sub Drawtext_x_Axis1(ByVal s As String, ByVal x As Double, ByVal y As Double, _
                  ByVal cL As Color, ByVal fsize As Integer)
@@ -115,6 +118,7 @@ Public Class Graph
         ' Shifts the label 20 pixels below the point.
         g.DrawString(s, f, MyBrush, CSng(kx * x), CSng(-ky * (y) + 20))
         g.ScaleTransform(1, -1)
+        f.Dispose()
     End Sub
     ''' <summary>
     ''' size is a half-width in pixels, not data units.

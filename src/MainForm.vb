@@ -52,13 +52,14 @@ Public Class MainForm
         OpenFileDialog1.FileName = ""  '初期表示するファイル名
         OpenFileDialog1.Filter = "Excelファイル(*.xls)|*.xls"   '開くファイルの拡張子を設定
         OpenFileDialog1.InitialDirectory = "C:\temp" 'ファイルが入っているディレクトリを設定
-        ret = OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        ret = Windows.Forms.DialogResult.OK
+        Dim EXL As Object = Nothing
 
 
         Try
             If ret = Windows.Forms.DialogResult.OK Then
                 'Excelオブジェクトの作成
-                Dim EXL As Object
                 Dim bk As Object
                 Dim EXLSheet As Object
 
@@ -85,6 +86,7 @@ Public Class MainForm
                 bk = Nothing
             End If
         Catch
+            If EXL IsNot Nothing Then EXL.Quit()
             MsgBox("Sheet1に正しい内容を入力してください", , )
         End Try
     End Sub
@@ -96,13 +98,14 @@ Public Class MainForm
         OpenFileDialog1.FileName = ""  '初期表示するファイル名
         OpenFileDialog1.Filter = "CSVファイル(*.csv)|*.csv"   '開くファイルの拡張子を設定
         OpenFileDialog1.InitialDirectory = "C:\temp" 'ファイルが入っているディレクトリを設定
-        ret = OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        ret = Windows.Forms.DialogResult.OK
 
         Try
             If ret = Windows.Forms.DialogResult.OK Then
                 ' Encoding.Default is the system ANSI code page, so the CSV must be saved in that
                 ' encoding.
-                Dim sr As StreamReader = New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.Default)
+                Using sr As StreamReader = New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.Default)
                 figure1.figure(sr, W_index, U_index, Plot)
                 'Y軸・X軸のとりうる最大値・最小値の入力
                 Dim W_max = W_index(Plot - 1)
@@ -115,7 +118,7 @@ Public Class MainForm
                 MainForm_Load(sender, e)
                 figure1.PlotPoint(g1, W_index, U_index, Plot)
                 Label12.Text = Plot
-                sr.Close()
+                End Using
             End If
         Catch ex As Exception
             MsgBox("このファイルの内容では計算できません。", , )
@@ -130,8 +133,8 @@ Public Class MainForm
         'グラフ軸の再描写
         g1 = New Graph(pcbox1, log_x_min, log_x_max, log_y_min, log_y_max, dx, dy)
         figure1.GraphBase(g1, x_min, x_max, y_min, y_max)
-        ' ret holds the result of the most recent open dialog, so points are redrawn only when
-        ' that last dialog was confirmed.
+        ' ret becomes OK once an open dialog is confirmed, so points are redrawn only after a file
+        ' was chosen; a cancelled dialog keeps the data already loaded.
         If ret = Windows.Forms.DialogResult.OK Then
             figure1.PlotPoint(g1, W_index, U_index, Plot)
         End If
@@ -343,7 +346,7 @@ Public Class MainForm
         If ret = Windows.Forms.DialogResult.OK Then
             k1 = Val(TextBox5.Text)
             k2 = Val(TextBox6.Text)
-            If k1 = 0 Or k2 < k1 Or k2 > Plot Then
+            If k1 = 0 Or k2 < k1 Or k1 > Plot Then
                 k1 = 1
             End If
             If k2 > Plot Or k2 = 0 Or k2 > Plot Then
@@ -378,8 +381,8 @@ Public Class MainForm
         Next
 
         ' Incrementing line commits the slot just drawn; the next Draw or auto fit writes into a
-        ' new slot. k holds only 11 entries and consts 21 rows, so line must stay at or below 10.
-        line = line + 1
+        ' new slot. k holds only 11 entries, so line stops at 10 and stage 11 is drawn anew.
+        If line < UBound(k) Then line = line + 1
         Label10.Text = line + 1
     End Sub
 
@@ -456,8 +459,10 @@ Public Class MainForm
             mi = Val(TextBox7.Text)
             ma = Val(TextBox8.Text)
 
-            ' mi and ma count points from 1, both ends included. An empty or zero TextBox7 or
-            ' TextBox8 gives index -1, and nothing here catches it.
+            ' mi and ma count points from 1, both ends included. An empty or zero TextBox7 means
+            ' the first point, and an empty, zero or too large TextBox8 the last, as in Button1.
+            If mi = 0 Then mi = 1
+            If ma = 0 Or ma > Plot Then ma = Plot
             W_max = W_index(ma - 1)
             W_min = W_index(mi - 1)
             U_min = U_index(mi - 1)

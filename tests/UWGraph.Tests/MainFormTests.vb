@@ -128,6 +128,11 @@ Public Class MainFormTests
         form.追加描写AToolStripMenuItem.PerformClick()
         Assert.Equal("0.0002", form.Label7.Text)
         Assert.Equal("2", form.Label10.Text)
+        ' Eleven stages are kept: from then on 曲線追加 draws the eleventh anew.
+        For stage As Integer = 2 To 12
+            form.追加描写AToolStripMenuItem.PerformClick()
+        Next
+        Assert.Equal("11", form.Label10.Text)
     End Sub
 
     <Fact>
@@ -155,7 +160,16 @@ Public Class MainFormTests
         form.Button3.PerformClick()
         Assert.Equal({1.0, 1000, 0.001, 1}, Axes())
         ' Each point is the same blue circle, so points 2 to 6 take five elevenths of the blue of all eleven.
-        Assert.Equal(Pixels(Color.Blue) * 5, zoomed * 11)
+        Dim all As Integer = Pixels(Color.Blue)
+        Assert.Equal(all * 5, zoomed * 11)
+        ' An empty start means the first point, and an empty or too large end the last.
+        For Each last As String In {"", "20"}
+            form.TextBox7.Text = ""
+            form.TextBox8.Text = last
+            form.Button2.PerformClick()
+            Assert.Equal({1.0, 1000, 0.001, 1}, Axes())
+            Assert.Equal(all, Pixels(Color.Blue))
+        Next
     End Sub
 
     <Fact>
