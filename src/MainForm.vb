@@ -52,13 +52,13 @@ Public Class MainForm
         OpenFileDialog1.FileName = ""  '初期表示するファイル名
         OpenFileDialog1.Filter = "Excelファイル(*.xls)|*.xls"   '開くファイルの拡張子を設定
         OpenFileDialog1.InitialDirectory = "C:\temp" 'ファイルが入っているディレクトリを設定
-        If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
-        ret = Windows.Forms.DialogResult.OK
+        Dim chosen = OpenFileDialog1.ShowDialog()
         Dim EXL As Object = Nothing
 
 
         Try
-            If ret = Windows.Forms.DialogResult.OK Then
+            If chosen = Windows.Forms.DialogResult.OK Then
+                ret = chosen
                 'Excelオブジェクトの作成
                 Dim bk As Object
                 Dim EXLSheet As Object
@@ -98,11 +98,11 @@ Public Class MainForm
         OpenFileDialog1.FileName = ""  '初期表示するファイル名
         OpenFileDialog1.Filter = "CSVファイル(*.csv)|*.csv"   '開くファイルの拡張子を設定
         OpenFileDialog1.InitialDirectory = "C:\temp" 'ファイルが入っているディレクトリを設定
-        If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
-        ret = Windows.Forms.DialogResult.OK
+        Dim chosen = OpenFileDialog1.ShowDialog()
 
         Try
-            If ret = Windows.Forms.DialogResult.OK Then
+            If chosen = Windows.Forms.DialogResult.OK Then
+                ret = chosen
                 ' Encoding.Default is the system ANSI code page, so the CSV must be saved in that
                 ' encoding.
                 Using sr As StreamReader = New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.Default)
