@@ -128,7 +128,7 @@ Public Class MainForm
 
 
     'フォームのサイズ変更
-    Private Sub frmGraphsample1_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    Private Sub MainForm_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         '描画するコントロールのサイズ変更時のイベント
         'グラフ軸の再描写
         g1 = New Graph(pcbox1, log_x_min, log_x_max, log_y_min, log_y_max, dx, dy)
