@@ -141,15 +141,15 @@ Public Class MainForm
 
         '更新前の描画の復元
         Dim i As Integer
-        Dim a, b, c, d As Double
+        Dim A, c, W, m As Double
         ' Runs to line inclusive, because slot line holds the current curve that has not been
         ' committed by 曲線追加 yet.
         For i = 0 To line
-            a = consts(i, 0)
-            b = consts(i, 1)
-            c = consts(i, 2)
-            d = consts(i, 3)
-            figure1.curve(g1, a, b, c, d, x_min, x_max)
+            A = consts(i, 0)
+            c = consts(i, 1)
+            W = consts(i, 2)
+            m = consts(i, 3)
+            figure1.curve(g1, A, c, W, m, x_min, x_max)
         Next
     End Sub
 
@@ -163,10 +163,10 @@ Public Class MainForm
         consts(line, 2) = Val(TextBox4.Text)
         consts(line, 3) = Val(TextBox1.Text)
 
-        Dim a As Double = consts(line, 0)
-        Dim b As Double = consts(line, 1)
-        Dim c As Double = consts(line, 2)
-        Dim d As Double = consts(line, 3)
+        Dim A As Double = consts(line, 0)
+        Dim c As Double = consts(line, 1)
+        Dim W As Double = consts(line, 2)
+        Dim m As Double = consts(line, 3)
 
         'グラフ軸の再描写
         g1 = New Graph(pcbox1, log_x_min, log_x_max, log_y_min, log_y_max, dx, dy)
@@ -189,7 +189,7 @@ Public Class MainForm
             figure1.PlotPoint(g1, W_index, U_index, Plot, k1, k2)
 
             ' LSM takes the end of the range before the start.
-            Label7.Text = Format(figure1.LSM(a, b, c, d, W_index, U_index, k2, k1), "0.0000")
+            Label7.Text = Format(figure1.LSM(A, c, W, m, W_index, U_index, k2, k1), "0.0000")
             ' k(line) keeps the last point of the range so the export can put this stage's
             ' constants on that row.
             k(line) = k2
@@ -198,18 +198,18 @@ Public Class MainForm
         '更新前の描画の復元
         Dim i As Integer
         For i = 0 To line
-            a = consts(i, 0)
-            b = consts(i, 1)
-            c = consts(i, 2)
-            d = consts(i, 3)
-            figure1.curve(g1, a, b, c, d, x_min, x_max)
+            A = consts(i, 0)
+            c = consts(i, 1)
+            W = consts(i, 2)
+            m = consts(i, 3)
+            figure1.curve(g1, A, c, W, m, x_min, x_max)
             ' Each stage's labels sit 0.8 decades to the right of the previous one, in log axis
             ' units.
             g1.Drawtext(i + 1 & "段階", Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 1.2, Color.Black, 9)
-            g1.Drawtext("m =" & d, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 1.0, Color.Black, 9)
-            g1.Drawtext("c =" & b, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.8, Color.Black, 9)
-            g1.Drawtext("A =" & a, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.6, Color.Black, 9)
-            g1.Drawtext("W =" & c, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.4, Color.Black, 9)
+            g1.Drawtext("m =" & m, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 1.0, Color.Black, 9)
+            g1.Drawtext("c =" & c, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.8, Color.Black, 9)
+            g1.Drawtext("A =" & A, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.6, Color.Black, 9)
+            g1.Drawtext("W =" & W, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.4, Color.Black, 9)
         Next
 
     End Sub
@@ -294,18 +294,18 @@ Public Class MainForm
         End If
         '更新前の描画の復元
         Dim j As Integer
-        Dim a, b, c, d As Double
+        Dim A, c, W, m As Double
         For j = 0 To line
-            a = consts(j, 0)
-            b = consts(j, 1)
-            c = consts(j, 2)
-            d = consts(j, 3)
-            figure1.curve(g1, a, b, c, d, x_min, x_max)
+            A = consts(j, 0)
+            c = consts(j, 1)
+            W = consts(j, 2)
+            m = consts(j, 3)
+            figure1.curve(g1, A, c, W, m, x_min, x_max)
             g1.Drawtext(j + 1 & "段階", Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 1.2, Color.Black, 9)
-            g1.Drawtext("m =" & d, Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 1.0, Color.Black, 9)
-            g1.Drawtext("c =" & b, Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 0.8, Color.Black, 9)
-            g1.Drawtext("A =" & a, Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 0.6, Color.Black, 9)
-            g1.Drawtext("W =" & c, Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 0.4, Color.Black, 9)
+            g1.Drawtext("m =" & m, Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 1.0, Color.Black, 9)
+            g1.Drawtext("c =" & c, Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 0.8, Color.Black, 9)
+            g1.Drawtext("A =" & A, Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 0.6, Color.Black, 9)
+            g1.Drawtext("W =" & W, Math.Log10(x_min) + j * 0.8 + 0.2, Math.Log10(y_min) + 0.4, Color.Black, 9)
         Next
     End Sub
 
@@ -336,7 +336,7 @@ Public Class MainForm
     '曲線の追加
     Private Sub 追加描写AToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 追加描写AToolStripMenuItem.Click
         Dim i As Integer
-        Dim a, b, c, d As Double
+        Dim A, c, W, m As Double
 
 
         'グラフ軸の再描写
@@ -368,16 +368,16 @@ Public Class MainForm
 
         '追加の曲線を描くループ
         For i = 0 To line
-            a = consts(i, 0)
-            b = consts(i, 1)
-            c = consts(i, 2)
-            d = consts(i, 3)
-            figure1.curve(g1, a, b, c, d, x_min, x_max)
+            A = consts(i, 0)
+            c = consts(i, 1)
+            W = consts(i, 2)
+            m = consts(i, 3)
+            figure1.curve(g1, A, c, W, m, x_min, x_max)
             g1.Drawtext(i + 1 & "段階", Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 1.2, Color.Black, 9)
-            g1.Drawtext("m =" & d, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 1.0, Color.Black, 9)
-            g1.Drawtext("c =" & b, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.8, Color.Black, 9)
-            g1.Drawtext("A =" & a, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.6, Color.Black, 9)
-            g1.Drawtext("W =" & c, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.4, Color.Black, 9)
+            g1.Drawtext("m =" & m, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 1.0, Color.Black, 9)
+            g1.Drawtext("c =" & c, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.8, Color.Black, 9)
+            g1.Drawtext("A =" & A, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.6, Color.Black, 9)
+            g1.Drawtext("W =" & W, Math.Log10(x_min) + i * 0.8 + 0.2, Math.Log10(y_min) + 0.4, Color.Black, 9)
         Next
 
         ' Incrementing line commits the slot just drawn; the next Draw or auto fit writes into a
