@@ -216,15 +216,15 @@ Public Class MainForm
 
     'データを自動判別する
     Private Sub 自動描写ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自動描写ToolStripMenuItem.Click
-        ' s starts at 1000, so if no residual falls below 1000, slot 0, slot 1 and W stay 0.
+        ' s starts at 1000, so if no residual falls below 1000, A, c and W stay 0.
         Dim s As Double = 1000
-        Dim b1, a1, d1 As Double
-        Dim b2, a2 As Double
+        Dim A1, c1, W2 As Double
+        Dim A2, c2 As Double
         Dim S_total As Double = 0
         Dim S_total0 As Double = 0
-        Dim c1 As Double = 1
+        Dim m1 As Double = 1
         Dim x_span, dc As Double
-        Dim W2 As Double
+        Dim W1 As Double
         Dim i As Integer
 
         x_span = Math.Log10(x_max) - Math.Log10(x_min)
@@ -256,33 +256,31 @@ Public Class MainForm
 
             figure1.PlotPoint(g1, W_index, U_index, Plot, k1, k2)
 
-            ' Grid search: about 51 W values × 400 values for slot 0 × 61 values for slot 1 gives
-            ' roughly 1.2 million LSM calls, with m held at c1 = 1.
+            ' Grid search: about 51 W values × 400 values of A × 61 values of c gives roughly 1.2
+            ' million LSM calls, with m held at m1 = 1.
             For i = 0 To x_span * 10
                 '区間を分割していき、最小になる点でのWを決定する
-                W2 = 10 ^ (Math.Log10(x_min) + i * dc)
-                For b1 = 0.01 To 4 Step 0.01
-                    For a1 = -1 To 2 Step 0.05
+                W1 = 10 ^ (Math.Log10(x_min) + i * dc)
+                For A1 = 0.01 To 4 Step 0.01
+                    For c1 = -1 To 2 Step 0.05
 
-                        ' b1 goes into the slot stored as A (consts 0) and a1 into the slot stored
-                        ' as c (consts 1), matching the order Button1 passes to LSM.
-                        S_total0 = figure1.LSM(b1, a1, W2, c1, W_index, U_index, k2, k1)
+                        S_total0 = figure1.LSM(A1, c1, W1, m1, W_index, U_index, k2, k1)
 
                         If S_total0 < s Then
                             s = S_total0
-                            b2 = b1
-                            a2 = a1
-                            d1 = W2
+                            A2 = A1
+                            c2 = c1
+                            W2 = W1
                         End If
 
                     Next
                 Next
             Next
-            d1 = figure1.keta(d1, 3, 0)
-            consts(line, 0) = figure1.keta(b2, 3, 0)
-            consts(line, 1) = figure1.keta(a2, 3, 0)
-            consts(line, 2) = figure1.keta(d1, 3, 0)
-            consts(line, 3) = figure1.keta(c1, 3, 0)
+            W2 = figure1.keta(W2, 3, 0)
+            consts(line, 0) = figure1.keta(A2, 3, 0)
+            consts(line, 1) = figure1.keta(c2, 3, 0)
+            consts(line, 2) = figure1.keta(W2, 3, 0)
+            consts(line, 3) = figure1.keta(m1, 3, 0)
             TextBox3.Text = consts(line, 0)
             TextBox2.Text = consts(line, 1)
             TextBox4.Text = consts(line, 2)
