@@ -87,7 +87,7 @@ Public Class MainForm
             End If
         Catch
             If EXL IsNot Nothing Then EXL.Quit()
-            MsgBox("Sheet1に正しい内容を入力してください", , )
+            MsgBox("Sheet1に正しい内容を入力してください")
         End Try
     End Sub
 
@@ -121,7 +121,7 @@ Public Class MainForm
                 End Using
             End If
         Catch ex As Exception
-            MsgBox("このファイルの内容では計算できません。", , )
+            MsgBox("このファイルの内容では計算できません。")
 
         End Try
     End Sub
@@ -180,7 +180,7 @@ Public Class MainForm
             If k1 = 0 Or k2 < k1 Or k1 > Plot Then
                 k1 = 1
             End If
-            If k2 > Plot Or k2 = 0 Or k2 > Plot Then
+            If k2 > Plot Or k2 = 0 Then
                 k2 = Plot
             End If
             TextBox5.Text = k1
@@ -220,7 +220,6 @@ Public Class MainForm
         Dim s As Double = 1000
         Dim A1, c1, W2 As Double
         Dim A2, c2 As Double
-        Dim S_total As Double = 0
         Dim S_total0 As Double = 0
         Dim m1 As Double = 1
         Dim x_span, dc As Double
@@ -248,7 +247,7 @@ Public Class MainForm
             If k1 = 0 Or k2 < k1 Or k1 > Plot Then
                 k1 = 1
             End If
-            If k2 > Plot Or k2 = 0 Or k2 > Plot Then
+            If k2 > Plot Or k2 = 0 Then
                 k2 = Plot
             End If
             TextBox5.Text = k1
@@ -347,7 +346,7 @@ Public Class MainForm
             If k1 = 0 Or k2 < k1 Or k1 > Plot Then
                 k1 = 1
             End If
-            If k2 > Plot Or k2 = 0 Or k2 > Plot Then
+            If k2 > Plot Or k2 = 0 Then
                 k2 = Plot
             End If
             TextBox5.Text = k1

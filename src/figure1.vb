@@ -248,7 +248,7 @@ Module figure1
             ' does not exceed j.
             For k As Integer = z1 - 1 To z2 - 1
 
-                If k + 1 > k And z2 <= j Then 'ズームするデータのプロットデータ色分け
+                If z2 <= j Then 'ズームするデータのプロットデータ色分け
 
                     g1.Plot(Math.Log10(W_index(k)), Math.Log10(U_index(k)), Color.Blue, 4, 2)
 
@@ -288,7 +288,7 @@ Module figure1
     Function LSM_CS(ByVal A As Double, ByVal c As Double, ByVal W As Double, ByVal m As Double, ByRef W_index() As Double, ByRef U_index() As Double, ByVal K2 As Integer, ByVal K1 As Double) As Double
         Dim U1 As Double
         Dim sigma1, sigma2, sigma3 As Double
-        Dim sigma, sigma4, sigma5, S As Double
+        Dim sigma, sigma4, sigma5 As Double
         Dim w_g As Double
         Dim U_g As Double
 
